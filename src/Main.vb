@@ -484,6 +484,27 @@ Public Class Main
             End If
         End If
     End Sub
+    Private Sub SetConnectedControls()
+        btnConnect.Enabled = True
+        btnConnect.Text = "Disconnect"
+        ProgramToolStripMenuConnect.Enabled = False
+        ProgramToolStripMenuDisconnect.Enabled = True
+
+        AccountToolStripMenuItem.Enabled = True
+        ProgramToolStripMenuItem.Enabled = True
+        cmsNotify.Enabled = True
+
+        lblStatus.Text = "Connected"
+        lblStatus.ForeColor = Color.Green
+
+        ' Index 1 is the "on" image in imglist.
+        SetIcon(1)
+        isConnected = True
+        TimerStats.Enabled = True
+
+        cmbServers.Enabled = True
+        cmbType.Enabled = True
+    End Sub
     Private Sub SetDisconnectedControls()
         If btnConnect.InvokeRequired Then
             Dim d As New SetButtonCallback(AddressOf SetDisconnectedControls)
@@ -697,10 +718,11 @@ Public Class Main
         SetDisconnectedControls()
 
         SetRemainingDays()
+        BrowserTimer.Start()
 
         ' This runs last. Its ServerUpdateCompleted event repopulates the server lists through
         ' UpdateServersEventHandler.
-        objUtils.UpdateServerInfo()
+        objUtils.UpdateServers()
 
     End Sub
     Private Sub lbllnkAbout_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lbllnkAbout.Click
