@@ -156,6 +156,9 @@ Public Class ovpn
         RaiseEvent Disconnected()
     End Sub
     Public Sub ProgramExited()
+        ' OpenVPN's last lines (a failed login, EXITING) are read before Disconnected closes the
+        ' management connection; after 2 seconds the reader is no longer waited for.
+        procThread.Join(2000)
         RaiseEvent Disconnected()
     End Sub
     ''' <summary>
@@ -259,10 +262,12 @@ Public Class ovpn
                             SendMessage("username 'Auth' " & strUsername & vbCrLf)
 
                         Case "Verification Failed"
+                            ' True ends ControlConnection's loop, so the EXITING line that follows
+                            ' does not also report CouldNotConnect.
                             RaiseEvent UserPasswordError()
                             client.Close()
                             stream.Close()
-                            Return False
+                            Return True
                     End Select
                 Case ">STATE"
                     ' Lines arrive as ">STATE:time,NAME,..."; field 1 is the state name.
