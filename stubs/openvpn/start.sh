@@ -15,6 +15,7 @@ if [ ! -f pki/server.crt ]; then
     -extfile pki/server.ext -out pki/server.crt 2>/dev/null
 fi
 cp pki/ca.crt "$1/ca.crt"
+if [ -f server.pid ] && kill -0 "$(cat server.pid)" 2>/dev/null; then exit 0; fi
 address=$(getent ahostsv4 localhost | awk 'NR == 1 { print $1 }')
 for host in $(awk -F '\t' '$1 == "server" { print $3 }' ../ElriNor/data.txt | sort -u); do
   grep -q "[[:space:]]ov-$host\$" /etc/hosts || echo "$address ov-$host" >> /etc/hosts

@@ -1,0 +1,119 @@
+Imports System.Reflection
+Imports System.Threading
+
+' Every test shares the program's global state (working folder, settings.inf, default forms).
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
+''' <summary>
+''' Runs the program's forms on one Windows Forms thread, as the program's own UI thread does, in the
+''' folder tests/work, with the account service stand-in running (test.sh starts it).
+''' </summary>
+Friend Module Ui
+
+    Friend ReadOnly Repo As String = FindRepo()
+    Friend ReadOnly Work As String = Path.Combine(Repo, "tests", "work")
+    Friend ReadOnly AccountService As String = Path.Combine(Repo, "stubs", "ElriNor")
+    Private ReadOnly Marshal As Control = StartUiThread()
+
+    Private Function FindRepo() As String
+        Dim folder As String = AppDomain.CurrentDomain.BaseDirectory
+        Do Until Directory.Exists(Path.Combine(folder, "stubs"))
+            folder = Path.GetDirectoryName(folder.TrimEnd(Path.DirectorySeparatorChar))
+        Loop
+        Directory.CreateDirectory(Path.Combine(folder, "tests", "work"))
+        Environment.CurrentDirectory = Path.Combine(folder, "tests", "work")
+        ' Mono's settings provider does not read a test assembly's config (the test host has no entry
+        ' assembly), so the service address that the program's App.config gives is set here.
+        Dim settings As Configuration.ApplicationSettingsBase = CType(GetType(Main).Assembly.GetType("Melrebex.My.MySettings").GetProperty("Default").GetValue(Nothing), Configuration.ApplicationSettingsBase)
+        settings("MelreBex_ElriNor_ElriNor") = XDocument.Load(GetType(Main).Assembly.Location & ".config").Descendants("value").First().Value
+        Return folder
+    End Function
+
+    ''' <summary>Called by each test class first: makes tests/work the working folder.</summary>
+    Friend Sub Enter()
+        Assert.Equal(Work, Environment.CurrentDirectory)
+    End Sub
+
+    Private Function StartUiThread() As Control
+        Dim ready As New ManualResetEventSlim()
+        Dim created As Control = Nothing
+        Dim thread As New Thread(Sub()
+                                     created = New Control()
+                                     created.CreateControl()
+                                     ready.Set()
+                                     Application.Run()
+                                 End Sub) With {.IsBackground = True}
+        thread.SetApartmentState(ApartmentState.STA)
+        thread.Start()
+        ready.Wait()
+        Return created
+    End Function
+
+    Friend Function Run(Of T)(ByVal work As Func(Of T)) As T
+        Return CType(Marshal.Invoke(work), T)
+    End Function
+
+    Friend Sub Run(ByVal work As Action)
+        Marshal.Invoke(work)
+    End Sub
+
+    ''' <summary>For what opens a modal dialog: returns at once.</summary>
+    Friend Sub Post(ByVal work As Action)
+        Marshal.BeginInvoke(work)
+    End Sub
+
+    Friend Function WaitFor(ByVal condition As Func(Of Boolean), Optional ByVal seconds As Integer = 20) As Boolean
+        Dim deadline As Date = Date.Now.AddSeconds(seconds)
+        Do
+            If Run(condition) Then Return True
+            Thread.Sleep(100)
+        Loop While Date.Now < deadline
+        Return False
+    End Function
+
+    ''' <summary>The form's default instance on the UI thread, as My.Forms gives it to the program.</summary>
+    Friend Function MyForm(ByVal name As String) As Form
+        Return Run(Function()
+                       Dim project As Type = GetType(Main).Assembly.GetType("Melrebex.My.MyProject")
+                       Dim forms As Object = project.GetProperty("Forms", BindingFlags.NonPublic Or BindingFlags.Static).GetValue(Nothing)
+                       Return CType(forms.GetType().GetProperty(name).GetValue(forms), Form)
+                   End Function)
+    End Function
+
+    Friend Function Find(Of T As Control)(ByVal form As Form, ByVal name As String) As T
+        Return CType(form.Controls.Find(name, True)(0), T)
+    End Function
+
+    ''' <summary>Calls a form's private handler or method by name, on the UI thread.</summary>
+    Friend Sub CallPrivate(ByVal target As Object, ByVal name As String, ParamArray args As Object())
+        Run(Sub() target.GetType().GetMethod(name, BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.Instance).Invoke(target, args))
+    End Sub
+
+    ''' <summary>Waits for the dialog of that name to be shown and gives it.</summary>
+    Friend Function OpenDialog(ByVal name As String) As Form
+        Dim found As Form = Nothing
+        Assert.True(WaitFor(Function()
+                                found = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(f) f.Name = name AndAlso f.Visible)
+                                Return found IsNot Nothing
+                            End Function), name & " was not shown")
+        Return found
+    End Function
+
+    ''' <summary>Waits for the message dialog (MSG), presses OK and gives its text.</summary>
+    Friend Function AnswerMessage() As String
+        Dim dialog As Form = OpenDialog("MSG")
+        Return Run(Function()
+                       Dim text As String = Find(Of Label)(dialog, "lblMessage").Text
+                       Find(Of Button)(dialog, "btnOK").PerformClick()
+                       Return text
+                   End Function)
+    End Function
+
+    ''' <summary>Starts afresh: no settings.inf and no phonebook, as on a first start.</summary>
+    Friend Sub FreshStart()
+        File.Delete("settings.inf")
+        File.Delete("melrebex.dat")
+        Run(Sub() Configs.CheckConfigFile())
+    End Sub
+
+End Module
