@@ -32,7 +32,10 @@ Public Class ForgotPassword
                     txtCaptcha.Enabled = False
                     txtEmail.Enabled = False
                     btnRecaptcha.Visible = False
-                    Dispose()
+                    ' Mono's ShowDialog never returns for a form disposed while shown: it is disposed
+                    ' after closing.
+                    Close()
+                    BeginInvoke(New MethodInvoker(AddressOf Dispose))
                 Else
                     lblError.Visible = True
                     lblError.ForeColor = Color.Red
@@ -63,7 +66,7 @@ Public Class ForgotPassword
 
     Private Sub btnCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnClose.Click
         Close()
-        Dispose()
+        BeginInvoke(New MethodInvoker(AddressOf Dispose))
     End Sub
 
     Private Sub txtEmail_KeyPress(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtEmail.KeyPress

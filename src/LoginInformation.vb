@@ -48,13 +48,15 @@ Public Class LoginInformation
     End Sub
 
     Private Sub btnCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCancel.Click
-        Me.Dispose()
+        ' Mono's ShowDialog never returns for a form disposed while shown: it is disposed after closing.
+        Me.Close()
+        Me.BeginInvoke(New MethodInvoker(AddressOf Dispose))
     End Sub
 
     Private Sub lnkForgotPAssword_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles lnkForgotPassword.LinkClicked
         Me.Close()
-        Me.Dispose()
         ForgotPassword.ShowDialog()
+        Me.BeginInvoke(New MethodInvoker(AddressOf Dispose))
 
     End Sub
 

@@ -18,7 +18,9 @@ Public Class Signup
     End Sub
 
     Private Sub btnCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCancel.Click
-        Me.Dispose()
+        ' Mono's ShowDialog never returns for a form disposed while shown: it is disposed after closing.
+        Me.Close()
+        Me.BeginInvoke(New MethodInvoker(AddressOf Dispose))
     End Sub
 
     Private Sub Signup_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
@@ -45,7 +47,8 @@ Public Class Signup
                             MSG.ShowMessage("Error", "There was an error creating your account please try again later.", Color.Red)
                         Case SignupMessages.Successful
                             MSG.ShowMessage("Signup", "Your account has been successfully created and" & vbNewLine & " your password has been emailed to you.", Color.Green)
-                            Me.Dispose()
+                            Me.Close()
+                            Me.BeginInvoke(New MethodInvoker(AddressOf Dispose))
                     End Select
                 Else
                     MSG.ShowMessage("Error", "The entered email address is not valid.", Color.Red)

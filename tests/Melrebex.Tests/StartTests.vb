@@ -18,4 +18,67 @@ Public Class StartTests
         Run(Sub() main.Close())
     End Sub
 
+    <Fact>
+    Public Sub AMissingOrUnreadableSettingsFileIsWrittenAfreshFromTheService()
+        FreshStart()
+        Dim address As String = New Melrebex.ElriNor.ElriNor().Url
+        Assert.Equal(address, Configs.GetSelectedURL())
+        Assert.Contains(address, Configs.GetServiceURL())
+        Assert.Equal("PPTP", Configs.GetSelectedMode())
+        Assert.Equal("", Configs.GetAccount().Username)
+        Assert.Equal("", Configs.GetAccount().Password)
+        Assert.Equal({"US-NewYork", "DE-Frankfurt", "GB-London"}, Configs.GetServers().Select(Function(s) s.ServerName))
+        Assert.Equal("US-NewYork", Configs.GetSelectedServer())
+        Assert.True(Main.IsValidServersCheckSum)
+
+        Configs.SetSelectedMode("OVPN")
+        File.WriteAllText("settings.inf", "not the settings")
+        Run(Sub() Configs.CheckConfigFile())
+        Assert.Equal("PPTP", Configs.GetSelectedMode())
+    End Sub
+
+    <Fact>
+    Public Sub SettingsGoThroughSettingsInfAndAreReadOnTheNextStart()
+        FreshStart()
+        Configs.SetSelectedMode("L2TP")
+        Configs.SetSelectedServer("GB-London")
+        Configs.StoreAccount(New AccountInfo With {.Username = "a@example.com", .Password = "p<&>"})
+        Configs.SetServers(New List(Of ServerInfo) From {New ServerInfo With {.ServerName = "FR-Paris", .HostName = "localhost", .Country = "France", .Secret = ""}})
+        Configs.SetServiceURLs(New List(Of ServiceURLInfo) From {New ServiceURLInfo With {.Id = 1, .ServiceUrl = "http://localhost:1/"}, New ServiceURLInfo With {.Id = 2, .ServiceUrl = "http://localhost:2/"}})
+        Configs.SetServersCheckSum("sum")
+
+        Assert.DoesNotContain("GB-London", File.ReadAllText("settings.inf"))
+        Assert.StartsWith("<Config>", Melrebex.IO.LoadConfig())
+        Run(Sub() Configs.CheckConfigFile())
+        Assert.Equal("L2TP", Configs.GetSelectedMode())
+        Assert.Equal("GB-London", Configs.GetSelectedServer())
+        Assert.Equal("p<&>", Configs.GetAccount().Password)
+        Assert.Equal("France", Configs.GetServers().Single().Country)
+        Assert.Equal({"http://localhost:1/", "http://localhost:2/"}, Configs.GetServiceURL())
+        Assert.Equal("sum", Configs.GetServersCheckSum())
+    End Sub
+
+    <Fact>
+    Public Sub TheServersCheckSumFlagSaysWhetherTheStoredServersAreTheServices()
+        FreshStart()
+        Assert.True(Main.IsValidServersCheckSum)
+        Configs.SetServersCheckSum("an older list")
+        Run(Sub() Configs.CheckConfigFile())
+        Assert.False(Main.IsValidServersCheckSum)
+    End Sub
+
+    <Fact>
+    Public Sub TheCloseBoxAsksAndOnlyYesClosesTheProgram()
+        FreshStart()
+        Dim main As Form = MyForm("Main")
+        Run(Sub() main.Show())
+        Post(Sub() CallPrivate(main, "pnlClose_Click", Nothing, EventArgs.Empty))
+        Run(Sub() Find(Of Button)(OpenDialog("ConfirmMSG"), "btnNo").PerformClick())
+        Assert.True(WaitFor(Function() Not OpenDialog("Main").IsDisposed AndAlso Application.OpenForms.Cast(Of Form).All(Function(f) f.Name <> "ConfirmMSG" OrElse Not f.Visible)))
+
+        Post(Sub() CallPrivate(main, "pnlClose_Click", Nothing, EventArgs.Empty))
+        Run(Sub() Find(Of Button)(OpenDialog("ConfirmMSG"), "btnYes").PerformClick())
+        Assert.True(WaitFor(Function() main.IsDisposed))
+    End Sub
+
 End Class

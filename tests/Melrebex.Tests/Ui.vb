@@ -116,4 +116,54 @@ Friend Module Ui
         Run(Sub() Configs.CheckConfigFile())
     End Sub
 
+    ''' <summary>
+    ''' Signs a new address up at the account service as the program does, reads the password that it
+    ''' "mailed" from the outbox and, for days above 0, writes a paid-until date as billing would.
+    ''' </summary>
+    Friend Function NewAccount(Optional ByVal days As Integer = 0) As AccountInfo
+        Dim email As String = "t" & Guid.NewGuid().ToString("N").Substring(0, 10) & "@example.com"
+        Assert.Equal(Melrebex.ElriNor.SignupMessages.Successful, New Melrebex.ElriNor.ElriNor().Signup(Utils.Encrypt(email)))
+        If days > 0 Then
+            Dim accounts As String = Path.Combine(AccountService, "accounts.txt")
+            File.WriteAllLines(accounts, File.ReadAllLines(accounts).Select(Function(line) If(line.StartsWith(email & vbTab), line.Substring(0, line.LastIndexOf(vbTab)) & vbTab & Date.Today.AddDays(days).ToString("yyyy-MM-dd"), line)))
+        End If
+        Return New AccountInfo With {.Username = email, .Password = MailedPassword(email)}
+    End Function
+
+    ''' <summary>The last password that the account service mailed to the address.</summary>
+    Friend Function MailedPassword(ByVal email As String) As String
+        Dim line As String = File.ReadAllLines(Path.Combine(AccountService, "outbox.txt")).Last(Function(l) l.StartsWith("To: " & email & vbTab))
+        Return line.Substring(line.IndexOf("Password: ") + "Password: ".Length)
+    End Function
+
+    ''' <summary>Shows Main as the program does; its Shown event runs Startup.</summary>
+    Friend Function ShowMain() As Main
+        Dim main As Main = CType(MyForm("Main"), Main)
+        Run(Sub() main.Show())
+        Return main
+    End Function
+
+    Friend Function Text(ByVal form As Form, ByVal name As String) As String
+        Return Run(Function() form.Controls.Find(name, True)(0).Text)
+    End Function
+
+    Friend Sub Click(ByVal form As Form, ByVal name As String)
+        Run(Sub() Find(Of Button)(form, name).PerformClick())
+    End Sub
+
+    ''' <summary>Fills the named boxes, then presses the button; for what answers with a message.</summary>
+    Friend Function Submit(ByVal form As Form, ByVal button As String, ParamArray boxesAndTexts As String()) As String
+        Post(Sub()
+                 For i As Integer = 0 To boxesAndTexts.Length - 1 Step 2
+                     form.Controls.Find(boxesAndTexts(i), True)(0).Text = boxesAndTexts(i + 1)
+                 Next
+                 Find(Of Button)(form, button).PerformClick()
+             End Sub)
+        Return AnswerMessage()
+    End Function
+
+    Friend Function PrivateField(ByVal target As Object, ByVal name As String) As Object
+        Return target.GetType().GetField(name, BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(target)
+    End Function
+
 End Module

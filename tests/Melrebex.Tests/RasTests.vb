@@ -1,0 +1,86 @@
+Public Class RasTests
+
+    Public Sub New()
+        Enter()
+    End Sub
+
+    <Fact>
+    Public Sub PptpConnectsShowsTrafficAndDisconnectsThroughMain()
+        FreshStart()
+        Configs.StoreAccount(New AccountInfo With {.Username = "a@example.com", .Password = "p"})
+        Dim main As Main = ShowMain()
+        Click(main, "btnConnect")
+        Assert.True(WaitFor(Function() Text(main, "lblStatus") = "Connected"))
+        Assert.Equal("Disconnect", Text(main, "btnConnect"))
+        ' Loopback traffic moves the interface counters that the statistics report.
+        Call New Net.WebClient().DownloadString(Utils.GetBrowserUrl("", ""))
+        Assert.True(WaitFor(Function() Text(main, "lblBytesReceived") <> "0"))
+
+        Click(main, "btnConnect")
+        Assert.True(WaitFor(Function() Text(main, "lblStatus") = "Disconnected"))
+        Assert.Equal("0", Text(main, "lblBytesReceived"))
+        Assert.Equal("Connect", Text(main, "btnConnect"))
+        Run(Sub() main.Close())
+    End Sub
+
+    <Fact>
+    Public Sub ConnectWithNoAccountAsksForOneAndDialsNothingWithoutIt()
+        FreshStart()
+        Dim main As Main = ShowMain()
+        Post(Sub() Find(Of Button)(main, "btnConnect").PerformClick())
+        Click(OpenDialog("LoginInformation"), "btnCancel")
+        Threading.Thread.Sleep(1000)
+        Assert.Equal("Disconnected", Text(main, "lblStatus"))
+        Assert.Equal("Connect", Text(main, "btnConnect"))
+        Run(Sub() main.Close())
+    End Sub
+
+    <Fact>
+    Public Sub AServerWhoseHostDoesNotResolveEndsInCouldNotConnect()
+        FreshStart()
+        Configs.StoreAccount(New AccountInfo With {.Username = "a@example.com", .Password = "p"})
+        EntryManager.ClearEntries()
+        EntryManager.CreateEntries(Configs.GetServers().Select(Function(s) New ServerInfo With {.ServerName = s.ServerName, .HostName = "nohost.invalid", .Secret = s.Secret}).ToList())
+        Dim main As Main = ShowMain()
+        Post(Sub() Find(Of Button)(main, "btnConnect").PerformClick())
+        Assert.Equal("Could not connect to server.", AnswerMessage())
+        Assert.Equal("Error", Text(main, "lblStatus"))
+        Run(Sub() main.Close())
+    End Sub
+
+    <Fact>
+    Public Sub EntryManagerWritesAnL2tpAndAPptpEntryForEveryServer()
+        File.Delete("melrebex.dat")
+        Assert.False(EntryManager.RasHasEntry())
+        Assert.True(EntryManager.CreateEntries(New List(Of ServerInfo) From {
+            New ServerInfo With {.ServerName = "US-A", .HostName = "a.example", .Secret = "s3cret"},
+            New ServerInfo With {.ServerName = "DE-B", .HostName = "b.example", .Secret = ""}}))
+        Assert.Equal({"US-A-L2TP" & vbTab & "a.example" & vbTab & "L2tpOnly" & vbTab & "WAN Miniport (L2TP)" & vbTab & "True" & vbTab & "s3cret" & vbTab & "0",
+                      "US-A-PPTP" & vbTab & "a.example" & vbTab & "PptpOnly" & vbTab & "WAN Miniport (PPTP)" & vbTab & "False" & vbTab & vbTab & "0",
+                      "DE-B-L2TP" & vbTab & "b.example" & vbTab & "L2tpOnly" & vbTab & "WAN Miniport (L2TP)" & vbTab & "False" & vbTab & vbTab & "0",
+                      "DE-B-PPTP" & vbTab & "b.example" & vbTab & "PptpOnly" & vbTab & "WAN Miniport (PPTP)" & vbTab & "False" & vbTab & vbTab & "0"},
+                     File.ReadAllLines("melrebex.dat"))
+        Assert.True(EntryManager.RasHasEntry())
+        Assert.True(EntryManager.ClearEntries())
+        Assert.False(EntryManager.RasHasEntry())
+    End Sub
+
+    <Fact>
+    Public Sub ConnectorReportsAPasswordErrorOnTwoAuthNotifiesAndCouldNotConnectOnTwoConnectDevices()
+        Dim raised As New List(Of String)
+        Dim connector As New Connector()
+        AddHandler connector.PasswordError, Sub() raised.Add("PasswordError")
+        AddHandler connector.CouldNotConnect, Sub() raised.Add("CouldNotConnect")
+        For Each state As DotRas.RasConnectionState In {6, 10, 6, 14, 6, 18, 6}
+            CallPrivate(connector, "Dialer_StateChanges", Nothing, New DotRas.StateChangedEventArgs(state, IntPtr.Zero))
+        Next
+        Assert.Empty(raised)
+        CallPrivate(connector, "Dialer_StateChanges", Nothing, New DotRas.StateChangedEventArgs(DotRas.RasConnectionState.AuthNotify, IntPtr.Zero))
+        Assert.Equal({"PasswordError"}, raised)
+        For Each state As DotRas.RasConnectionState In {2, 2}
+            CallPrivate(connector, "Dialer_StateChanges", Nothing, New DotRas.StateChangedEventArgs(state, IntPtr.Zero))
+        Next
+        Assert.Equal({"PasswordError", "CouldNotConnect"}, raised)
+    End Sub
+
+End Class
