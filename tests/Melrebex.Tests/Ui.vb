@@ -89,28 +89,41 @@ Friend Module Ui
         Run(Sub() target.GetType().GetMethod(name, BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.Instance).Invoke(target, args))
     End Sub
 
-    ''' <summary>Waits for the dialog of that name to be shown and gives it.</summary>
+    ''' <summary>
+    ''' Waits for the dialog of that name to be shown and gives it. It looks from this thread: under
+    ''' Mono, a message that the UI thread handles while a dialog is opening can end that dialog.
+    ''' </summary>
     Friend Function OpenDialog(ByVal name As String) As Form
-        Dim found As Form = Nothing
-        Assert.True(WaitFor(Function()
-                                found = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(f) f.Name = name AndAlso f.Visible)
-                                Return found IsNot Nothing
-                            End Function), name & " was not shown")
-        Return found
+        Dim deadline As Date = Date.Now.AddSeconds(20)
+        Do
+            Dim found As Form = Application.OpenForms.Cast(Of Form).ToArray().FirstOrDefault(Function(f) f.Name = name AndAlso f.Visible)
+            If found IsNot Nothing Then
+                Thread.Sleep(300)
+                Return found
+            End If
+            Thread.Sleep(100)
+        Loop While Date.Now < deadline
+        Throw New Xunit.Sdk.XunitException(name & " was not shown")
     End Function
 
-    ''' <summary>Waits for the message dialog (MSG), presses OK and gives its text.</summary>
+    ''' <summary>
+    ''' Waits for the message dialog (MSG), presses OK and gives its text. Mono needs a moment after a
+    ''' dialog closes before the next one opens, or the next one can close at once.
+    ''' </summary>
     Friend Function AnswerMessage() As String
         Dim dialog As Form = OpenDialog("MSG")
-        Return Run(Function()
-                       Dim text As String = Find(Of Label)(dialog, "lblMessage").Text
-                       Find(Of Button)(dialog, "btnOK").PerformClick()
-                       Return text
-                   End Function)
+        Dim text As String = Run(Function()
+                                     Dim shown As String = Find(Of Label)(dialog, "lblMessage").Text
+                                     Find(Of Button)(dialog, "btnOK").PerformClick()
+                                     Return shown
+                                 End Function)
+        Thread.Sleep(700)
+        Return text
     End Function
 
     ''' <summary>Starts afresh: no settings.inf and no phonebook, as on a first start.</summary>
     Friend Sub FreshStart()
+        Thread.Sleep(700)
         File.Delete("settings.inf")
         File.Delete("melrebex.dat")
         Run(Sub() Configs.CheckConfigFile())
@@ -151,11 +164,14 @@ Friend Module Ui
         Run(Sub() Find(Of Button)(form, name).PerformClick())
     End Sub
 
-    ''' <summary>Fills the named boxes, then presses the button; for what answers with a message.</summary>
+    ''' <summary>
+    ''' Fills the named boxes (Nothing: with the form's captcha text), then presses the button; for
+    ''' what answers with a message.
+    ''' </summary>
     Friend Function Submit(ByVal form As Form, ByVal button As String, ParamArray boxesAndTexts As String()) As String
         Post(Sub()
                  For i As Integer = 0 To boxesAndTexts.Length - 1 Step 2
-                     form.Controls.Find(boxesAndTexts(i), True)(0).Text = boxesAndTexts(i + 1)
+                     form.Controls.Find(boxesAndTexts(i), True)(0).Text = If(boxesAndTexts(i + 1), CStr(PrivateField(form, "CaptchaStr")).ToLower())
                  Next
                  Find(Of Button)(form, button).PerformClick()
              End Sub)
