@@ -5,13 +5,14 @@
 # account service and, as root, the OpenVPN server. They are stopped when the program ends.
 set -e
 cd "$(dirname "$0")"
+root=$PWD
 dotnet build stubs/ElriNor/ElriNor.vbproj -nologo -v q
 mkdir -p run
 cp -r src/bin/Debug/net48/. run/
 ln -sf "$(command -v openvpn)" run/openvpn.exe
 (cd stubs/ElriNor && exec mono bin/Debug/net48/ElriNor.exe) > run/elrinor.log 2>&1 &
 elrinor=$!
-trap 'kill $elrinor; kill $(cat stubs/openvpn/server.pid 2>/dev/null) 2>/dev/null; true' EXIT
+trap 'kill $elrinor; kill $(cat "$root/stubs/openvpn/server.pid" 2>/dev/null) 2>/dev/null; true' EXIT
 if [ "$(id -u)" = 0 ]; then
   stubs/openvpn/start.sh "$PWD/run"
 else

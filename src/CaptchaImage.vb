@@ -211,7 +211,11 @@ Public Class CaptchaImage
             New PointF(rect.Width - ran.Next(rect.Width) / wf, rect.Height - ran.Next(rect.Height) / wf)}
         Dim Matrix As Drawing2D.Matrix = New Drawing2D.Matrix
         Matrix.Translate(0, 0)
+        ' libgdiplus (Mono) does not implement Warp and leaves the path empty: the text is then drawn
+        ' unwarped.
+        Dim unwarped As Drawing2D.GraphicsPath = CType(gPath.Clone(), Drawing2D.GraphicsPath)
         gPath.Warp(points, rect, Matrix, Drawing2D.WarpMode.Perspective, 0)
+        If gPath.GetBounds().IsEmpty Then gPath = unwarped
         ' Both colours are black, so this fills solid; it is reused for the noise dots.
         brush = New Drawing2D.HatchBrush(Drawing2D.HatchStyle.LargeConfetti, Color.Black, Color.Black)
         g.FillPath(brush, gPath)

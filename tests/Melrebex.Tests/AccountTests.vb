@@ -108,6 +108,20 @@ Public Class AccountTests
     End Sub
 
     <Fact>
+    Public Sub TheCaptchaImageShowsItsTextOverTheNoise()
+        Dim image As Bitmap = New CaptchaImage("AB12CD", 210, 55).Image
+        Dim black As Integer = 0
+        For x As Integer = 0 To image.Width - 1
+            For y As Integer = 0 To image.Height - 1
+                Dim pixel As Color = image.GetPixel(x, y)
+                If pixel.R < 40 AndAlso pixel.G < 40 AndAlso pixel.B < 40 Then black += 1
+            Next
+        Next
+        ' The noise dots alone blacken about 250 pixels; the text about 2,000 more.
+        Assert.True(black > 1000, black & " black pixels")
+    End Sub
+
+    <Fact>
     Public Sub ForgotPasswordGivesEachOutcomeItsMessageAndMailsThePasswordAgain()
         FreshStart()
         Dim account As AccountInfo = NewAccount()
