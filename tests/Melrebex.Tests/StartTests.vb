@@ -73,11 +73,11 @@ Public Class StartTests
         Dim main As Form = MyForm("Main")
         Run(Sub() main.Show())
         Post(Sub() CallPrivate(main, "pnlClose_Click", Nothing, EventArgs.Empty))
-        Run(Sub() Find(Of Button)(OpenDialog("ConfirmMSG"), "btnNo").PerformClick())
-        Assert.True(WaitFor(Function() Not OpenDialog("Main").IsDisposed AndAlso Application.OpenForms.Cast(Of Form).All(Function(f) f.Name <> "ConfirmMSG" OrElse Not f.Visible)))
+        Dismiss(OpenDialog("ConfirmMSG"), "btnNo")
+        Assert.False(Run(Function() main.IsDisposed OrElse Application.OpenForms.Cast(Of Form).Any(Function(f) f.Name = "ConfirmMSG")))
 
         Post(Sub() CallPrivate(main, "pnlClose_Click", Nothing, EventArgs.Empty))
-        Run(Sub() Find(Of Button)(OpenDialog("ConfirmMSG"), "btnYes").PerformClick())
+        Dismiss(OpenDialog("ConfirmMSG"), "btnYes")
         Assert.True(WaitFor(Function() main.IsDisposed))
     End Sub
 

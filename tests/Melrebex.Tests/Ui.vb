@@ -112,17 +112,19 @@ Friend Module Ui
     ''' </summary>
     Friend Function AnswerMessage() As String
         Dim dialog As Form = OpenDialog("MSG")
-        Dim text As String = Run(Function()
-                                     Dim shown As String = Find(Of Label)(dialog, "lblMessage").Text
-                                     Find(Of Button)(dialog, "btnOK").PerformClick()
-                                     Return shown
-                                 End Function)
-        Thread.Sleep(700)
+        Dim text As String = Run(Function() Find(Of Label)(dialog, "lblMessage").Text)
+        Dismiss(dialog, "btnOK")
         Return text
     End Function
 
     ''' <summary>Starts afresh: no settings.inf and no phonebook, as on a first start.</summary>
     Friend Sub FreshStart()
+        ' What an earlier test left open is closed first, the dialogs before Main.
+        Run(Sub()
+                For Each form As Form In Application.OpenForms.Cast(Of Form).Reverse().ToArray()
+                    form.Close()
+                Next
+            End Sub)
         Thread.Sleep(700)
         File.Delete("settings.inf")
         File.Delete("melrebex.dat")
@@ -162,6 +164,12 @@ Friend Module Ui
 
     Friend Sub Click(ByVal form As Form, ByVal name As String)
         Run(Sub() Find(Of Button)(form, name).PerformClick())
+    End Sub
+
+    ''' <summary>Presses a button that closes its dialog, then lets Mono settle (see AnswerMessage).</summary>
+    Friend Sub Dismiss(ByVal dialog As Form, ByVal button As String)
+        Click(dialog, button)
+        Thread.Sleep(700)
     End Sub
 
     ''' <summary>
