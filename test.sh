@@ -14,4 +14,4 @@ elrinor=$!
 trap 'kill $elrinor; kill $(cat stubs/openvpn/server.pid 2>/dev/null) 2>/dev/null; true' EXIT
 stubs/openvpn/start.sh "$PWD/tests/work"
 sleep 2
-MONO_IOMAP=all dotnet test tests/Melrebex.Tests/Melrebex.Tests.vbproj --no-build
+MONO_IOMAP=all dotnet test tests/Melrebex.Tests/Melrebex.Tests.vbproj --no-build "$@"

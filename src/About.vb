@@ -9,7 +9,7 @@ Public Class About
     End Sub
 
     Private Sub lnklblMiddleSite_LinkClicked(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles lnklblMiddleSite.LinkClicked
-        System.Diagnostics.Process.Start("https://www.vpn-provider.example")
+        Utils.OpenAddress("https://www.vpn-provider.example")
     End Sub
 
     Private Sub About_Load(sender As Object, e As EventArgs) Handles MyBase.Load
@@ -19,7 +19,7 @@ Public Class About
     End Sub
 
     Private Sub lnkEmail_LinkClicked(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles lnkEmail.LinkClicked
-        System.Diagnostics.Process.Start("mailto:support@vpn-provider.example")
+        Utils.OpenAddress("mailto:support@vpn-provider.example")
     End Sub
     Private Sub pnlTop_MouseMove(sender As Object, e As MouseEventArgs) Handles pnlTop.MouseMove
         Utils.TopMouseMove(e, Me, mPrevPos)

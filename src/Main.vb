@@ -568,7 +568,7 @@ Public Class Main
 
 
     Private Sub PurchaseToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PurchaseToolStripMenuItem.Click
-        Process.Start("https://www.vpnshop.example/members/nlPurchase.aspx")
+        Utils.OpenAddress("https://www.vpnshop.example/members/nlPurchase.aspx")
     End Sub
 
 
@@ -730,19 +730,19 @@ Public Class Main
     End Sub
 
     Private Sub pnlTwitter_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles pnlTwitter.Click
-        Process.Start("https://twitter.com/examplevpn")
+        Utils.OpenAddress("https://twitter.com/examplevpn")
     End Sub
 
     Private Sub pnlFacebook_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles pnlFacebook.Click
-        Process.Start("https://www.facebook.com/examplevpn")
+        Utils.OpenAddress("https://www.facebook.com/examplevpn")
     End Sub
 
     Private Sub pnlGoogle_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles pnlGoogle.Click
-        Process.Start("https://plus.google.com/100000000000000000000/")
+        Utils.OpenAddress("https://plus.google.com/100000000000000000000/")
     End Sub
 
     Private Sub pnlLinkedIn_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles pnlLinkedIn.Click
-        Process.Start("http://ca.linkedin.com/in/examplevpn")
+        Utils.OpenAddress("http://ca.linkedin.com/in/examplevpn")
     End Sub
 
     Private Sub BrowserTimer_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BrowserTimer.Tick
@@ -764,7 +764,7 @@ Public Class Main
 #End Region
 
     Private Sub lbllnkPurchase_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lbllnkPurchase.Click
-        Process.Start("https://www.vpnshop.example/members/nlPurchase.aspx")
+        Utils.OpenAddress("https://www.vpnshop.example/members/nlPurchase.aspx")
 
     End Sub
 

@@ -220,6 +220,18 @@ Public Class Utils
         End If
     End Function
 
+    ''' <summary>
+    ''' Opens a web or mail address with the desktop's program for it. Mono on Linux throws instead of
+    ''' reaching xdg-open itself, so the address is then handed to xdg-open.
+    ''' </summary>
+    Public Shared Sub OpenAddress(ByVal Address As String)
+        Try
+            Process.Start(Address)
+        Catch ex As System.ComponentModel.Win32Exception When Environment.OSVersion.Platform = PlatformID.Unix
+            Process.Start("xdg-open", """" & Address & """")
+        End Try
+    End Sub
+
     Public Shared Sub TopMouseMove(ByVal e As System.Windows.Forms.MouseEventArgs, ByRef objForm As System.Windows.Forms.Form, ByRef mPrevPos As System.Drawing.Point)
         If e.X < objForm.Location.X + objForm.Width And e.Y < objForm.Location.Y + objForm.Height Then
             Dim MouseDiff As New Size(e.X - mPrevPos.X, e.Y - mPrevPos.Y)

@@ -81,4 +81,24 @@ Public Class StartTests
         Assert.True(WaitFor(Function() main.IsDisposed))
     End Sub
 
+    <Fact>
+    Public Sub AboutsSiteLinkHandsItsAddressToTheBrowserAndTheDialogStays()
+        Dim browser As String = Path.Combine(Work, "browser.sh")
+        File.WriteAllText(browser, "#!/bin/sh" & vbLf & "echo ""$1"" > opened.txt" & vbLf)
+        Diagnostics.Process.Start("chmod", "+x " & browser).WaitForExit()
+        File.Delete("opened.txt")
+        Environment.SetEnvironmentVariable("BROWSER", browser)
+        Dim about As Form = MyForm("About")
+        Post(Sub() about.ShowDialog())
+        OpenDialog("About")
+        Run(Sub()
+                Dim link As LinkLabel = Find(Of LinkLabel)(about, "lnklblMiddleSite")
+                GetType(LinkLabel).GetMethod("OnLinkClicked", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(link, {New LinkLabelLinkClickedEventArgs(link.Links(0))})
+            End Sub)
+        Assert.True(WaitFor(Function() File.Exists("opened.txt") AndAlso File.ReadAllText("opened.txt").Contains(vbLf)))
+        Assert.Equal("https://www.vpn-provider.example", File.ReadAllText("opened.txt").Trim())
+        Assert.True(Run(Function() about.Visible))
+        Dismiss(about, "btnClose")
+    End Sub
+
 End Class
