@@ -591,8 +591,9 @@ Public Class Main
         End If
     End Sub
     Private Sub Main_Paint(ByVal sender As System.Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles MyBase.Paint
-        ' This replaces the designer's transparency key on every paint.
-        Me.TransparencyKey = System.Drawing.Color.FromArgb(255)
+        ' This replaces the designer's transparency key on the first paint. Setting it on every paint
+        ' made Mono rewrite the window's state, so a minimised window read as Normal.
+        If Me.TransparencyKey <> System.Drawing.Color.FromArgb(255) Then Me.TransparencyKey = System.Drawing.Color.FromArgb(255)
 
     End Sub
     Private Sub pnlTop_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles pnlTop.MouseMove

@@ -82,6 +82,20 @@ Public Class StartTests
     End Sub
 
     <Fact>
+    Public Sub TheMinimiseBoxMinimisesMainAndTheTrayIconsDoubleClickBringsItBack()
+        FreshStart()
+        Dim main As Form = ShowMain()
+        CallPrivate(main, "pnlMinimize_Click", Nothing, EventArgs.Empty)
+        Assert.True(WaitFor(Function() main.WindowState = FormWindowState.Minimized))
+        ' A paint while minimised must leave the state as it is.
+        Run(Sub() main.Refresh())
+        Assert.False(WaitFor(Function() main.WindowState <> FormWindowState.Minimized, 2))
+        CallPrivate(main, "niMiddle_MouseDoubleClick", Nothing, New MouseEventArgs(MouseButtons.Left, 2, 0, 0, 0))
+        Assert.True(WaitFor(Function() main.WindowState = FormWindowState.Normal))
+        Run(Sub() main.Close())
+    End Sub
+
+    <Fact>
     Public Sub AboutsSiteLinkHandsItsAddressToTheBrowserAndTheDialogStays()
         Dim browser As String = Path.Combine(Work, "browser.sh")
         File.WriteAllText(browser, "#!/bin/sh" & vbLf & "echo ""$1"" > opened.txt" & vbLf)
