@@ -551,8 +551,8 @@ Public Class Main
             TimerStats.Enabled = False
             btnConnect.Text = "Connect"
 
-            cmbServers.Enabled = Me.Enabled
-            cmbType.Enabled = Me.Enabled
+            cmbServers.Enabled = True
+            cmbType.Enabled = True
 
             ' Needed because the BackgroundImage setter above does not invalidate the form.
             Refresh()

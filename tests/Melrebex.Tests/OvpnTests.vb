@@ -1,6 +1,7 @@
 Imports System.Net
 Imports System.Net.Sockets
 Imports System.Reflection
+Imports System.Threading
 
 Public Class OvpnTests
 
@@ -40,9 +41,15 @@ Public Class OvpnTests
         Configs.SetSelectedMode("OVPN")
         Dim main As Main = ShowMain()
         Post(Sub() Find(Of Button)(main, "btnConnect").PerformClick())
-        Assert.Equal("Username and/or Password Error.", AnswerMessage())
-        Assert.True(WaitFor(Function() Text(main, "lblStatus") = "Disconnected"))
+        ' The message is answered once OpenVPN has ended, so its Disconnected notice arrives while
+        ' the message is open.
+        Dim message As Form = OpenDialog("MSG")
         Assert.True(WaitFor(Function() Not OpenVpnRuns()))
+        Thread.Sleep(3000)
+        Assert.Equal("Username and/or Password Error.", Text(message, "lblMessage"))
+        Dismiss(message, "btnOK")
+        Assert.True(WaitFor(Function() Text(main, "lblStatus") = "Disconnected"))
+        Assert.True(Run(Function() Find(Of ComboBox)(main, "cmbServers").Enabled AndAlso Find(Of ComboBox)(main, "cmbType").Enabled))
         Run(Sub() main.Close())
     End Sub
 
