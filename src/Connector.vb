@@ -26,8 +26,8 @@ Public Class Connector
     End Sub
     Private Sub Dialer_StateChanges(ByVal sender As Object, ByVal e As StateChangedEventArgs) Handles Dialer.StateChanged
         If e.State = 1 Then
-            ' PortOpened is set on the first report of this state and never cleared in this class.
-            ' Every later report raises CouldNotConnect, even on a later Connect.
+            ' PortOpened is set on the first report of this state in a dial; Connect clears it, so
+            ' a later report in the same dial raises CouldNotConnect.
             If PortOpened = True Then
                 RaiseEvent CouldNotConnect()
             Else
@@ -128,6 +128,11 @@ Public Class Connector
         SetIsOVPN(VPN)
         If IsOVPN = False Then
             Dialer.Credentials = cred
+            ' A new dial starts with none of the last dial's states or its connection.
+            PortOpened = False
+            Event2 = False
+            Auth = False
+            objConnection = Nothing
             Dialer.DialAsync()
         Else
             OVPNConnect(VPN)
@@ -170,9 +175,10 @@ Public Class Connector
         Return Nothing
     End Function
     Public Sub Disconnect(ByVal VPN As VpnProperties)
-        ' The branch follows IsOVPN as set by the last Connect.
+        ' The branch follows IsOVPN as set by the last Connect. A dial that has not connected yet
+        ' has no connection, so it is cancelled.
         If IsOVPN = False Then
-            objConnection.HangUp()
+            If objConnection Is Nothing Then Dialer.DialAsyncCancel() Else objConnection.HangUp()
         Else
             objOVPN.Disconnect()
         End If

@@ -7,15 +7,15 @@ Public Class EntryManager
     Public Shared Function CreateEntries(ByVal ServersInfo As List(Of ServerInfo)) As Boolean
         Try
             Dim myRasPhoneBook As New RasPhoneBook
+            Dim allCreated As Boolean = True
             myRasPhoneBook.Open("melrebex.dat")
             For Each myServer As ServerInfo In ServersInfo
-                ' The per-entry results are not checked, so a failed entry still leaves a return
-                ' of True.
-                CreateL2TPEntry(myServer)
-                CreatePPTPEntry(myServer)
+                ' Every entry is tried; one that fails makes the result False.
+                allCreated = CreateL2TPEntry(myServer) And allCreated
+                allCreated = CreatePPTPEntry(myServer) And allCreated
                 Utils.SSTPSupport()
             Next
-            Return True
+            Return allCreated
         Catch ex As Exception
             Return False
         End Try

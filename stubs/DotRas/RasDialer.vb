@@ -44,15 +44,23 @@ Namespace DotRas
         Public Property EntryName As String
         Public Property Credentials As NetworkCredential
         Public Event StateChanged(ByVal sender As Object, ByVal e As StateChangedEventArgs)
+        Private cancelled As Boolean
 
         ''' <summary>Returns at once; the states are reported from another thread.</summary>
         Public Sub DialAsync()
+            cancelled = False
             Dim worker As New Thread(AddressOf Dial) With {.IsBackground = True}
             worker.Start()
         End Sub
 
+        ''' <summary>Stops the dial in progress: it reports no further state and makes no connection.</summary>
+        Public Sub DialAsyncCancel()
+            cancelled = True
+        End Sub
+
         Private Sub Report(ByVal state As RasConnectionState, Optional ByVal handle As IntPtr = Nothing)
             Thread.Sleep(100)
+            If cancelled Then Return
             RaiseEvent StateChanged(Me, New StateChangedEventArgs(state, handle))
         End Sub
 
@@ -75,6 +83,7 @@ Namespace DotRas
             Report(RasConnectionState.AuthProject)
             Report(RasConnectionState.Authenticated)
             Report(RasConnectionState.Projected)
+            If cancelled Then Return
             Report(RasConnectionState.Connected, RasConnection.Open())
         End Sub
     End Class
