@@ -168,7 +168,8 @@ Public Class ovpn
     Public Sub DisconnectedAction() Handles Me.Disconnected
         isConnected = 0
         retrycount = 0
-        authTimer.Enabled = False
+        ' OpenVPN can end before StartOpening has made the timer.
+        If authTimer IsNot Nothing Then authTimer.Enabled = False
         Try
             client.Close()
             stream.Close()
@@ -253,13 +254,13 @@ Public Class ovpn
                             ' The username was accepted, so the 5 second timer no longer cuts the
                             ' login short.
                             authTimer.Enabled = False
-                            SendMessage("password ""Auth"" " & strPassword & vbCrLf)
+                            SendMessage("password ""Auth"" " & Quote(strPassword) & vbCrLf)
                     End Select
                 Case ">PASSWORD"
                     Select Case strMessage.Split(":")(1)
 
                         Case "Need 'Auth' username/password" & vbCr
-                            SendMessage("username 'Auth' " & strUsername & vbCrLf)
+                            SendMessage("username 'Auth' " & Quote(strUsername) & vbCrLf)
 
                         Case "Verification Failed"
                             ' True ends ControlConnection's loop, so the EXITING line that follows
@@ -327,6 +328,13 @@ Public Class ovpn
         End Try
 
 
+    End Function
+    ''' <summary>
+    ''' One argument of a management command: in double quotes, with backslashes and double quotes
+    ''' escaped, so that spaces stay inside it.
+    ''' </summary>
+    Private Function Quote(ByVal Value As String) As String
+        Return """" & Replace(Replace(Value, "\", "\\"), """", "\""") & """"
     End Function
     Private Sub OnTimedEvent(ByVal source As Object, ByVal e As System.Timers.ElapsedEventArgs)
         Disconnect()
