@@ -22,8 +22,15 @@ Public Class ChangePassword
         If (Me.txtNewPassword.Text = Me.txtConfirmPassword.Text) Then
             Dim _services As New ElriNor.ElriNor
             Dim _account As AccountInfo = Configs.GetAccount()
+            Dim _changed As Boolean = False
+            _services.Url = Configs.GetSelectedURL
 
-            If (_services.ChangePassword(Utils.Encrypt(_account.Username), Utils.Encrypt(Me.txtCurrentPassword.Text), Utils.Encrypt(Me.txtNewPassword.Text))) Then
+            ' A call that fails, for example with the network down, counts as a refusal.
+            Try
+                _changed = _services.ChangePassword(Utils.Encrypt(_account.Username), Utils.Encrypt(Me.txtCurrentPassword.Text), Utils.Encrypt(Me.txtNewPassword.Text))
+            Catch ex As Exception
+            End Try
+            If (_changed) Then
                 ' The local copy is saved only after the service accepts the change, so the stored
                 ' password matches the service.
                 _account.Password = txtNewPassword.Text

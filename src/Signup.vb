@@ -29,12 +29,19 @@ Public Class Signup
 
     Private Sub btnSignup_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSignup.Click
         Dim Connection As New ElriNor.ElriNor()
+        Connection.Url = Configs.GetSelectedURL
         ' Both sides are upper-cased, so the check ignores case, but surrounding spaces still
         ' cause a mismatch. CaptchaStr is set in Load, before any click.
         If txtCaptcha.Text.ToUpper = CaptchaStr.ToUpper Then
             If txtEmail.Text = txtConfirmEmail.Text Then
                 If IsEmailValid(txtEmail.Text) Then
-                    Select Case Connection.Signup(Encrypt(txtEmail.Text))
+                    ' A call that fails, for example with the network down, is an unknown error.
+                    Dim Result As SignupMessages = SignupMessages.UnknownError
+                    Try
+                        Result = Connection.Signup(Encrypt(txtEmail.Text))
+                    Catch ex As Exception
+                    End Try
+                    Select Case Result
                         Case SignupMessages.AlreadySignedUp
                             MSG.ShowMessage("Signup Error", "The email address is already signed up on our system, you " & vbNewLine & " may use the forgot password option in the Login Information form.", Color.Red)
                             ResetControls()
