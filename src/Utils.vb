@@ -9,8 +9,9 @@ Public Class Utils
 
     Shared Function SSTPSupport() As Boolean
         Dim OSVersion As OperatingSystem = System.Environment.OSVersion
-        Dim VersionNumber As Decimal = Left(OSVersion.Version.ToString, 2)
-        If VersionNumber >= 12 Then
+        ' SSTP came with Windows 6.0 (Vista SP1 and Server 2008).
+        Dim VersionNumber As Decimal = OSVersion.Version.Major
+        If VersionNumber >= 6 Then
             Return True
         Else
             Return False
@@ -127,10 +128,11 @@ Public Class Utils
                 If Not Configs.GetServersCheckSum = GetServersCheckSum() Then
 
                     ServerList = GetServers()
-                    Configs.SetServersCheckSum(GetServersCheckSum)
 
+                    ' The checksum is stored only with the list that it stands for.
                     If ServerList IsNot Nothing Then
                         Configs.SetServers(ServerList)
+                        Configs.SetServersCheckSum(GetServersCheckSum)
 
                         For Each _ServerInfo As ServerInfo In ServerList
                             If _ServerInfo.ServerName = Configs.GetSelectedServer Then
