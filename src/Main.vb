@@ -328,9 +328,10 @@ Public Class Main
     Function GetBytesStr(ByVal inBytes As Int64) As String
 
         Dim ByteStr As String = ""
-        ' The exponent is the whole part of the base-1024 logarithm. For example, 5,000 bytes
-        ' gives about 1.23, which becomes 1, so the unit is KB.
-        Dim expoTemp As Double = Fix(Math.Log(inBytes, 1024))
+        ' The exponent is the whole part of the base-1024 logarithm, kept between 0 (Bytes, also
+        ' for 0 bytes) and 4 (TB). For example, 5,000 bytes gives about 1.23, which becomes 1, so
+        ' the unit is KB.
+        Dim expoTemp As Double = Math.Max(0, Math.Min(4, Fix(Math.Log(inBytes, 1024))))
 
         If expoTemp = 0 Then
             ByteStr = "Bytes"
@@ -347,17 +348,14 @@ Public Class Main
 
         If Not ByteStr = "Bytes" Then
 
-            ' When the unit is above bytes, the value is divided down to the next lower unit,
-            ' which is always at least 1024 and so has a thousands separator. Splitting on ","
-            ' keeps the part before the separator and the first two digits after it. For example,
-            ' 1,572,864 bytes gives exponent 2, then 1536, then "1,536", shown as "1.53 MB".
-            Randomtemp = Int(inBytes / (1024 ^ (Fix(Math.Log(inBytes, 1024)) - 1))).ToString("##,#")
-            Randomtemp = Randomtemp.Split(",")(0) & "." & Randomtemp.Split(",")(1).Substring(0, 2)
+            ' When the unit is above bytes, the value in that unit is cut to two decimals, with a
+            ' "." in every culture. For example, 1,572,864 bytes gives exponent 2, shown as "1.50 MB".
+            Randomtemp = (Int(inBytes * 100 / 1024 ^ expoTemp) / 100).ToString("0.00", Globalization.CultureInfo.InvariantCulture)
             Randomtemp &= " " & ByteStr
             Return Randomtemp
 
         Else
-            Return inBytes / ((1024 ^ Fix(Math.Log(inBytes, 1024)))) & " " & ByteStr
+            Return inBytes / ((1024 ^ expoTemp)) & " " & ByteStr
 
         End If
 
@@ -538,9 +536,9 @@ Public Class Main
             lblStatus.ForeColor = Color.Red
 
 
-            ' The flag resource name is the first two characters of the server name plus "_48".
-            ' The server name needs at least two characters.
-            pbFlag.Image = My.Resources.ResourceManager.GetObject(Configs.GetSelectedServer().Substring(0, 2) & "_48")
+            ' The flag resource name is the first two characters of the server name plus "_48". With
+            ' no server yet (the service could not be reached), no flag is found.
+            pbFlag.Image = My.Resources.ResourceManager.GetObject(Strings.Left(Configs.GetSelectedServer(), 2) & "_48")
 
             ' Index 0 is the "off" image and index 1 the "on" image in imglist.
             SetIcon(0)
@@ -576,7 +574,7 @@ Public Class Main
 #Region "Form Movement Events"
 
     Private Sub Main_MouseMove(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles MyBase.MouseMove
-        If e.X < Me.Location.X + 250 And e.Y < Me.Location.Y + 25 Then
+        If e.X < 250 And e.Y < 25 Then
             Dim mNewPos As Size = New Size(e.X - mPrevPos.X, e.Y - mPrevPos.Y)
             If e.Button = Windows.Forms.MouseButtons.Left Then
                 Me.Location = Me.Location + mNewPos
@@ -754,8 +752,10 @@ Public Class Main
     Private Sub UpdateBrowser()
         Try
             Dim objAccount As AccountInfo = Configs.GetAccount()
+            Dim url As String = Utils.GetBrowserUrl(objAccount.Username, objAccount.Password)
 
-            Browser.Navigate(Utils.GetBrowserUrl(objAccount.Username, objAccount.Password))
+            ' The address is fetched on this thread; the control is used on the UI thread.
+            Invoke(New MethodInvoker(Sub() Browser.Navigate(url)))
         Catch ex As Exception
 
         End Try
