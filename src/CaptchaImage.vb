@@ -190,6 +190,7 @@ Public Class CaptchaImage
         Do
             ' Only the decrement matters; the Math.Max result is discarded.
             Math.Max(System.Threading.Interlocked.Decrement(fontsize), fontsize + 1)
+            If pfont IsNot Nothing Then pfont.Dispose()
             pfont = New Font(_fontFamily, CType(fontsize, Single), FontStyle.Bold)
             fsize = g.MeasureString(Text, pfont)
         Loop While fsize.Width > rect.Width
@@ -217,6 +218,7 @@ Public Class CaptchaImage
         gPath.Warp(points, rect, Matrix, Drawing2D.WarpMode.Perspective, 0)
         If gPath.GetBounds().IsEmpty Then gPath = unwarped
         ' Both colours are black, so this fills solid; it is reused for the noise dots.
+        brush.Dispose()
         brush = New Drawing2D.HatchBrush(Drawing2D.HatchStyle.LargeConfetti, Color.Black, Color.Black)
         g.FillPath(brush, gPath)
         Dim max As Integer = Math.Max(rect.Width, rect.Height)

@@ -25,7 +25,7 @@ Public Class LoginInformation
 
             End If
         Catch ex As Exception
-            Dim wait As Integer = 2
+            MSG.ShowMessage("Error", "The account information could not be saved.", Color.Red)
         End Try
     End Sub
 
