@@ -21,6 +21,18 @@ Public Class AccountTests
         Run(Sub() updater.UpdateServers())
         Assert.Equal("US-NewYork", Configs.GetSelectedServer())
         Assert.Equal(2, completed)
+
+        ' A list that the service fails to give leaves the old checksum, so it is asked for again.
+        Dim data As String = Path.Combine(AccountService, "data.txt")
+        Dim served As String = File.ReadAllText(data)
+        File.AppendAllText(data, "server" & vbTab & "XX-Broken" & vbLf)
+        Try
+            Configs.SetServersCheckSum("an older list")
+            Run(Sub() updater.UpdateServers())
+            Assert.Equal("an older list", Configs.GetServersCheckSum())
+        Finally
+            File.WriteAllText(data, served)
+        End Try
     End Sub
 
     <Fact>
@@ -93,15 +105,22 @@ Public Class AccountTests
         FreshStart()
         Dim existing As AccountInfo = NewAccount()
         Dim email As String = "s" & Guid.NewGuid().ToString("N").Substring(0, 10) & "@example.com"
+        Dim working As String = Configs.GetSelectedURL()
         Dim main As Main = ShowMain()
         Post(Sub() CallPrivate(main, "lbllnkSignup_Click", Nothing, EventArgs.Empty))
         Dim dialog As Form = OpenDialog("Signup")
         Dim signUp = Function(address As String, confirm As String, captcha As String) Submit(dialog, "btnSignup", "txtEmail", address, "txtConfirmEmail", confirm, "txtCaptcha", captcha)
-        Assert.Equal("The Entered Captcha is not correct.", signUp(email, email, "WRONG"))
-        Assert.Equal("The entered email addresses are not the same.", signUp(email, "x" & email, Nothing))
-        Assert.Equal("The entered email address is not valid.", signUp("not an address", "not an address", Nothing))
-        Assert.StartsWith("The email address is already signed up", signUp(existing.Username, existing.Username, Nothing))
-        Assert.StartsWith("Your account has been successfully created", signUp(email, email, Nothing))
+        ' Signup goes to the selected address, which works while the default one is down.
+        WithTheDefaultServiceDown(Sub()
+                                      Assert.Equal("The Entered Captcha is not correct.", signUp(email, email, "WRONG"))
+                                      Assert.Equal("The entered email addresses are not the same.", signUp(email, "x" & email, Nothing))
+                                      Assert.Equal("The entered email address is not valid.", signUp("not an address", "not an address", Nothing))
+                                      Assert.StartsWith("The email address is already signed up", signUp(existing.Username, existing.Username, Nothing))
+                                      Configs.SetSelectedURL(Unanswering)
+                                      Assert.Equal("There was an error creating your account please try again later.", signUp(email, email, Nothing))
+                                      Configs.SetSelectedURL(working)
+                                      Assert.StartsWith("Your account has been successfully created", signUp(email, email, Nothing))
+                                  End Sub)
         Assert.True(WaitFor(Function() dialog.IsDisposed))
         Assert.Equal(0, Utils.GetRemainingDays(email, MailedPassword(email)))
         Run(Sub() main.Close())
@@ -149,9 +168,18 @@ Public Class AccountTests
         Post(Sub() CallPrivate(main, "lbllnkPassword_Click", Nothing, EventArgs.Empty))
         Dim dialog As Form = OpenDialog("ChangePassword")
         Dim change = Function(current As String, newPassword As String, confirm As String) Submit(dialog, "btnSave", "txtCurrentPassword", current, "txtNewPassword", newPassword, "txtConfirmPassword", confirm)
-        Assert.Equal("Your New Passwords Doesn't Match.", change(account.Password, "new-1", "new-2"))
-        Assert.StartsWith("The provided information probably the", change("wrong", "new-1", "new-1"))
-        Assert.Equal("Password Successfully Changed.", change(account.Password, "new-1", "new-1"))
+        Dim working As String = Configs.GetSelectedURL()
+        ' The change goes to the selected address, which works while the default one is down; with
+        ' no service answering, the form stays usable.
+        WithTheDefaultServiceDown(Sub()
+                                      Assert.Equal("Your New Passwords Doesn't Match.", change(account.Password, "new-1", "new-2"))
+                                      Assert.StartsWith("The provided information probably the", change("wrong", "new-1", "new-1"))
+                                      Configs.SetSelectedURL(Unanswering)
+                                      Assert.StartsWith("The provided information probably the", change(account.Password, "new-1", "new-1"))
+                                      Assert.True(Run(Function() Find(Of Button)(dialog, "btnSave").Enabled AndAlso Find(Of Button)(dialog, "btnCancel").Enabled))
+                                      Configs.SetSelectedURL(working)
+                                      Assert.Equal("Password Successfully Changed.", change(account.Password, "new-1", "new-1"))
+                                  End Sub)
         Assert.Equal("new-1", Configs.GetAccount().Password)
         Assert.Equal(0, Utils.GetRemainingDays(account.Username, "new-1"))
         Run(Sub() main.Close())

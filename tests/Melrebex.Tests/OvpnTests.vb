@@ -22,7 +22,10 @@ Public Class OvpnTests
     <Fact>
     Public Sub OvpnConnectsShowsTrafficAndDisconnectsThroughOpenVpn()
         FreshStart()
-        Configs.StoreAccount(NewAccount())
+        Dim account As AccountInfo = NewAccount()
+        ' A password may hold a space.
+        Assert.True(New Melrebex.ElriNor.ElriNor().ChangePassword(Utils.Encrypt(account.Username), Utils.Encrypt(account.Password), Utils.Encrypt("my password")))
+        Configs.StoreAccount(New AccountInfo With {.Username = account.Username, .Password = "my password"})
         Configs.SetSelectedMode("OVPN")
         Dim main As Main = ShowMain()
         Click(main, "btnConnect")

@@ -15,6 +15,15 @@ Public Class RasTests
         ' Loopback traffic moves the interface counters that the statistics report.
         Call New Net.WebClient().DownloadString(Utils.GetBrowserUrl("", ""))
         Assert.True(WaitFor(Function() Text(main, "lblBytesReceived") <> "0"))
+        ' Totals of a thousand units and more, and where the group separator is not ",".
+        Assert.Equal("1000.00 MB", main.GetBytesStr(1048576000))
+        Dim culture As Globalization.CultureInfo = Threading.Thread.CurrentThread.CurrentCulture
+        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("de-DE")
+        Try
+            Assert.Equal("1.50 MB", main.GetBytesStr(1572864))
+        Finally
+            Threading.Thread.CurrentThread.CurrentCulture = culture
+        End Try
 
         Click(main, "btnConnect")
         Assert.True(WaitFor(Function() Text(main, "lblStatus") = "Disconnected"))
@@ -51,14 +60,17 @@ Public Class RasTests
     Public Sub EntryManagerWritesAnL2tpAndAPptpEntryForEveryServer()
         File.Delete("melrebex.dat")
         Assert.False(EntryManager.RasHasEntry())
-        Assert.True(EntryManager.CreateEntries(New List(Of ServerInfo) From {
+        Dim servers As New List(Of ServerInfo) From {
             New ServerInfo With {.ServerName = "US-A", .HostName = "a.example", .Secret = "s3cret"},
-            New ServerInfo With {.ServerName = "DE-B", .HostName = "b.example", .Secret = ""}}))
+            New ServerInfo With {.ServerName = "DE-B", .HostName = "b.example", .Secret = ""}}
+        Assert.True(EntryManager.CreateEntries(servers))
         Assert.Equal({"US-A-L2TP" & vbTab & "a.example" & vbTab & "L2tpOnly" & vbTab & "WAN Miniport (L2TP)" & vbTab & "True" & vbTab & "s3cret" & vbTab & "0",
                       "US-A-PPTP" & vbTab & "a.example" & vbTab & "PptpOnly" & vbTab & "WAN Miniport (PPTP)" & vbTab & "False" & vbTab & vbTab & "0",
                       "DE-B-L2TP" & vbTab & "b.example" & vbTab & "L2tpOnly" & vbTab & "WAN Miniport (L2TP)" & vbTab & "False" & vbTab & vbTab & "0",
                       "DE-B-PPTP" & vbTab & "b.example" & vbTab & "PptpOnly" & vbTab & "WAN Miniport (PPTP)" & vbTab & "False" & vbTab & vbTab & "0"},
                      File.ReadAllLines("melrebex.dat"))
+        ' A second run finds the names taken.
+        Assert.False(EntryManager.CreateEntries(servers))
         Assert.True(EntryManager.RasHasEntry())
         Assert.True(EntryManager.ClearEntries())
         Assert.False(EntryManager.RasHasEntry())
@@ -80,6 +92,31 @@ Public Class RasTests
             CallPrivate(connector, "Dialer_StateChanges", Nothing, New DotRas.StateChangedEventArgs(state, IntPtr.Zero))
         Next
         Assert.Equal({"PasswordError", "CouldNotConnect"}, raised)
+    End Sub
+
+    <Fact>
+    Public Sub AConnectorDialsAgainAfterAHangUpAndCancelsADialThatHasNotConnected()
+        File.Delete("melrebex.dat")
+        EntryManager.CreateEntries(New List(Of ServerInfo) From {New ServerInfo With {.ServerName = "US-A", .HostName = "localhost", .Secret = ""}})
+        Dim raised As New List(Of String)
+        Dim connector As New Connector()
+        AddHandler connector.Connected, Sub() raised.Add("Connected")
+        AddHandler connector.Disconnected, Sub() raised.Add("Disconnected")
+        AddHandler connector.CouldNotConnect, Sub() raised.Add("CouldNotConnect")
+        Dim vpn As New VpnProperties With {.EntryName = "US-A-PPTP", .Username = "a@example.com", .Password = "p"}
+        connector.Connect(vpn)
+        Assert.True(WaitFor(Function() raised.Count = 1))
+        connector.Disconnect(vpn)
+        connector.Connect(vpn)
+        Assert.True(WaitFor(Function() raised.Count = 3))
+        Assert.Equal({"Connected", "Disconnected", "Connected"}, raised)
+        connector.Disconnect(vpn)
+        raised.Clear()
+
+        connector.Connect(vpn)
+        connector.Disconnect(vpn)
+        Threading.Thread.Sleep(1500)
+        Assert.Empty(raised)
     End Sub
 
 End Class

@@ -19,6 +19,18 @@ Public Class StartTests
     End Sub
 
     <Fact>
+    Public Sub MainStartsDisconnectedWithNoServersWhenTheServiceCannotBeReached()
+        FreshStart()
+        File.Delete("settings.inf")
+        WithTheDefaultServiceDown(Sub()
+                                      Dim main As Main = ShowMain()
+                                      Assert.Equal("Disconnected", Text(main, "lblStatus"))
+                                      Assert.Equal(0, Run(Function() Find(Of ComboBox)(main, "cmbServers").Items.Count))
+                                      Run(Sub() main.Close())
+                                  End Sub)
+    End Sub
+
+    <Fact>
     Public Sub AMissingOrUnreadableSettingsFileIsWrittenAfreshFromTheService()
         FreshStart()
         Dim address As String = New Melrebex.ElriNor.ElriNor().Url

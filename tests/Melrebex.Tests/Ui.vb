@@ -24,10 +24,28 @@ Friend Module Ui
         Environment.CurrentDirectory = Path.Combine(folder, "tests", "work")
         ' Mono's settings provider does not read a test assembly's config (the test host has no entry
         ' assembly), so the service address that the program's App.config gives is set here.
-        Dim settings As Configuration.ApplicationSettingsBase = CType(GetType(Main).Assembly.GetType("Melrebex.My.MySettings").GetProperty("Default").GetValue(Nothing), Configuration.ApplicationSettingsBase)
-        settings("MelreBex_ElriNor_ElriNor") = XDocument.Load(GetType(Main).Assembly.Location & ".config").Descendants("value").First().Value
+        ProgramSettings()("MelreBex_ElriNor_ElriNor") = XDocument.Load(GetType(Main).Assembly.Location & ".config").Descendants("value").First().Value
         Return folder
     End Function
+
+    ''' <summary>The program's My.Settings; MelreBex_ElriNor_ElriNor is the default service address.</summary>
+    Private Function ProgramSettings() As Configuration.ApplicationSettingsBase
+        Return CType(GetType(Main).Assembly.GetType("Melrebex.My.MySettings").GetProperty("Default").GetValue(Nothing), Configuration.ApplicationSettingsBase)
+    End Function
+
+    ''' <summary>A service address where nothing answers.</summary>
+    Friend Const Unanswering As String = "http://localhost:1/Services/ElriNor.asmx"
+
+    ''' <summary>Does the work with the default service address down, as when that server is.</summary>
+    Friend Sub WithTheDefaultServiceDown(ByVal work As Action)
+        Dim working As Object = ProgramSettings()("MelreBex_ElriNor_ElriNor")
+        ProgramSettings()("MelreBex_ElriNor_ElriNor") = Unanswering
+        Try
+            work()
+        Finally
+            ProgramSettings()("MelreBex_ElriNor_ElriNor") = working
+        End Try
+    End Sub
 
     ''' <summary>Called by each test class first: makes tests/work the working folder.</summary>
     Friend Sub Enter()
