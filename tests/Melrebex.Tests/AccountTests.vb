@@ -39,9 +39,8 @@ Public Class AccountTests
     Public Sub AnUnansweringSelectedAddressFallsBackToAStoredOne()
         FreshStart()
         Dim working As String = Configs.GetSelectedURL()
-        Dim unanswering As String = "http://localhost:1/Services/ElriNor.asmx"
-        Configs.SetServiceURLs(New List(Of ServiceURLInfo) From {New ServiceURLInfo With {.Id = 1, .ServiceUrl = unanswering}, New ServiceURLInfo With {.Id = 2, .ServiceUrl = working}})
-        Configs.SetSelectedURL(unanswering)
+        Configs.SetServiceURLs(New List(Of ServiceURLInfo) From {New ServiceURLInfo With {.Id = 1, .ServiceUrl = Unanswering}, New ServiceURLInfo With {.Id = 2, .ServiceUrl = working}})
+        Configs.SetSelectedURL(Unanswering)
         Main.FoundaUrl = False
         Run(Sub() Utils.FindaWorkingURL())
         Assert.True(Main.FoundaUrl)
