@@ -124,15 +124,16 @@ Public Class Utils
 
                 Dim ServerList As List(Of ServerInfo)
                 Dim ServerName As String = ""
+                Dim CheckSum As String = GetServersCheckSum()
 
-                If Not Configs.GetServersCheckSum = GetServersCheckSum() Then
+                If Not Configs.GetServersCheckSum = CheckSum Then
 
                     ServerList = GetServers()
 
                     ' The checksum is stored only with the list that it stands for.
                     If ServerList IsNot Nothing Then
                         Configs.SetServers(ServerList)
-                        Configs.SetServersCheckSum(GetServersCheckSum)
+                        Configs.SetServersCheckSum(CheckSum)
 
                         For Each _ServerInfo As ServerInfo In ServerList
                             If _ServerInfo.ServerName = Configs.GetSelectedServer Then
