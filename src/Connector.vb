@@ -9,12 +9,11 @@ Public Class Connector
     Private WithEvents objConnectionWatcher As New RasConnectionWatcher
     Private cred As New NetworkCredential
     Private objConnection As RasConnection
-    Private objcon2 As RasConnection
     Public Event Connected()
     Public Event Disconnected()
     Public Event CouldNotConnect()
     Public Event PasswordError()
-    Private Event2 As Boolean = False
+    Private DeviceConnecting As Boolean = False
     Private Auth As Boolean = False
     Private PortOpened As Boolean = False
     Public WithEvents objOVPN As New ovpn
@@ -24,8 +23,8 @@ Public Class Connector
         ' entries to the same file name.
         Dialer.PhoneBookPath = "melrebex.dat"
     End Sub
-    Private Sub Dialer_StateChanges(ByVal sender As Object, ByVal e As StateChangedEventArgs) Handles Dialer.StateChanged
-        If e.State = 1 Then
+    Private Sub Dialer_StateChanged(ByVal sender As Object, ByVal e As StateChangedEventArgs) Handles Dialer.StateChanged
+        If e.State = RasConnectionState.PortOpened Then
             ' PortOpened is set on the first report of this state in a dial; Connect clears it, so
             ' a later report in the same dial raises CouldNotConnect.
             If PortOpened = True Then
@@ -36,26 +35,26 @@ Public Class Connector
             Exit Sub
         End If
 
-        If e.State = 10 Then
+        If e.State = RasConnectionState.AuthProject Then
             Auth = False
             Exit Sub
         End If
 
-        If e.State = 18 Then
+        If e.State = RasConnectionState.Projected Then
             Auth = False
             Exit Sub
         End If
 
 
-        If e.State = 14 Then
+        If e.State = RasConnectionState.Authenticated Then
             Auth = False
             Exit Sub
         End If
 
-        If e.State = 6 Then
-            ' The first report arms Auth and a second one raises PasswordError. States 10, 14 and
-            ' 18 clear the flag in between, so only two reports with none of those states between
-            ' them count.
+        If e.State = RasConnectionState.AuthNotify Then
+            ' The first report arms Auth and a second one raises PasswordError. AuthProject,
+            ' Authenticated and Projected clear the flag in between, so only two reports with none
+            ' of those states between them count.
             If Auth = True Then
                 Auth = False
                 RaiseEvent PasswordError()
@@ -65,13 +64,13 @@ Public Class Connector
             Exit Sub
         End If
 
-        If e.State = 2 Then
+        If e.State = RasConnectionState.ConnectDevice Then
             ' Toggles: every second report raises CouldNotConnect and resets the flag.
-            If Event2 = True Then
-                Event2 = False
+            If DeviceConnecting = True Then
+                DeviceConnecting = False
                 RaiseEvent CouldNotConnect()
             Else
-                Event2 = True
+                DeviceConnecting = True
             End If
             Exit Sub
         End If
@@ -85,7 +84,7 @@ Public Class Connector
             RaiseEvent Connected()
             Exit Sub
         End If
-        If e.State = 8193 Then
+        If e.State = RasConnectionState.Disconnected Then
             RaiseEvent Disconnected()
             Exit Sub
         End If
@@ -93,7 +92,7 @@ Public Class Connector
     End Sub
 
 
-    Private Sub ConnectionWatcher_StateChanges(ByVal sender As Object, ByVal e As RasConnectionEventArgs) Handles objConnectionWatcher.Disconnected
+    Private Sub ConnectionWatcher_Disconnected(ByVal sender As Object, ByVal e As RasConnectionEventArgs) Handles objConnectionWatcher.Disconnected
         RaiseEvent Disconnected()
     End Sub
 
@@ -130,7 +129,7 @@ Public Class Connector
             Dialer.Credentials = cred
             ' A new dial starts with none of the last dial's states or its connection.
             PortOpened = False
-            Event2 = False
+            DeviceConnecting = False
             Auth = False
             objConnection = Nothing
             Dialer.DialAsync()

@@ -7,7 +7,7 @@ Imports System.Threading
 
 Namespace DotRas
 
-    ''' <summary>Windows' numbering, so that callers may compare with the numbers.</summary>
+    ''' <summary>The states that the dial reports, in Windows' numbering.</summary>
     Public Enum RasConnectionState
         PortOpened = 1
         ConnectDevice = 2

@@ -83,13 +83,13 @@ Public Class RasTests
         AddHandler connector.PasswordError, Sub() raised.Add("PasswordError")
         AddHandler connector.CouldNotConnect, Sub() raised.Add("CouldNotConnect")
         For Each state As DotRas.RasConnectionState In {6, 10, 6, 14, 6, 18, 6}
-            CallPrivate(connector, "Dialer_StateChanges", Nothing, New DotRas.StateChangedEventArgs(state, IntPtr.Zero))
+            CallPrivate(connector, "Dialer_StateChanged", Nothing, New DotRas.StateChangedEventArgs(state, IntPtr.Zero))
         Next
         Assert.Empty(raised)
-        CallPrivate(connector, "Dialer_StateChanges", Nothing, New DotRas.StateChangedEventArgs(DotRas.RasConnectionState.AuthNotify, IntPtr.Zero))
+        CallPrivate(connector, "Dialer_StateChanged", Nothing, New DotRas.StateChangedEventArgs(DotRas.RasConnectionState.AuthNotify, IntPtr.Zero))
         Assert.Equal({"PasswordError"}, raised)
         For Each state As DotRas.RasConnectionState In {2, 2}
-            CallPrivate(connector, "Dialer_StateChanges", Nothing, New DotRas.StateChangedEventArgs(state, IntPtr.Zero))
+            CallPrivate(connector, "Dialer_StateChanged", Nothing, New DotRas.StateChangedEventArgs(state, IntPtr.Zero))
         Next
         Assert.Equal({"PasswordError", "CouldNotConnect"}, raised)
     End Sub
