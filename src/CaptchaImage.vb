@@ -188,10 +188,9 @@ Public Class CaptchaImage
         ' pass until the measured text fits the width.
         fontsize = rect.Height + 15
         Do
-            ' Only the decrement matters; the Math.Max result is discarded.
-            Math.Max(System.Threading.Interlocked.Decrement(fontsize), fontsize + 1)
+            fontsize -= 1
             If pfont IsNot Nothing Then pfont.Dispose()
-            pfont = New Font(_fontFamily, CType(fontsize, Single), FontStyle.Bold)
+            pfont = New Font(_fontFamily, fontsize, FontStyle.Bold)
             fsize = g.MeasureString(Text, pfont)
         Loop While fsize.Width > rect.Width
 
@@ -222,8 +221,7 @@ Public Class CaptchaImage
         brush = New Drawing2D.HatchBrush(Drawing2D.HatchStyle.LargeConfetti, Color.Black, Color.Black)
         g.FillPath(brush, gPath)
         Dim max As Integer = Math.Max(rect.Width, rect.Height)
-        Dim i As Integer
-        i = 0
+        Dim i As Integer = 0
         ' One dot per 30 pixels: 150x60 gives 300 dots, each up to 2 px across.
         While i < CType((rect.Width * rect.Height / 30.0F), Integer)
             Dim x = ran.Next(rect.Width)
@@ -231,8 +229,7 @@ Public Class CaptchaImage
             Dim w As Integer = ran.Next(CType(max / 50, Integer))
             Dim h As Integer = ran.Next(CType(max / 50, Integer))
             g.FillEllipse(brush, x, y, w, h)
-            ' Only the increment matters; the Math.Min result is discarded.
-            Math.Min(Threading.Interlocked.Increment(i), i - 1)
+            i += 1
         End While
         pfont.Dispose()
         brush.Dispose()
@@ -251,7 +248,7 @@ Public Class CaptchaImage
         Try
             While i < size
                 randomText += ran.Next(10).ToString
-                Math.Min(Threading.Interlocked.Increment(i), i - 1)
+                i += 1
             End While
         Catch ex As Exception
             randomText = String.Empty
