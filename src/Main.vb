@@ -213,9 +213,7 @@ Public Class Main
         Try
             ' Any failure, such as an index outside the image list, leaves the icons unchanged.
             Dim bm As System.Drawing.Bitmap = imglist.Images(Status)
-            Dim i As System.IntPtr = New System.IntPtr
-            i = bm.GetHicon
-            Dim myico As System.Drawing.Icon = System.Drawing.Icon.FromHandle(i)
+            Dim myico As System.Drawing.Icon = System.Drawing.Icon.FromHandle(bm.GetHicon)
             niMiddle.Icon = myico
             Icon = myico
             Me.Refresh()
@@ -331,31 +329,28 @@ Public Class Main
         ' The exponent is the whole part of the base-1024 logarithm, kept between 0 (Bytes, also
         ' for 0 bytes) and 4 (TB). For example, 5,000 bytes gives about 1.23, which becomes 1, so
         ' the unit is KB.
-        Dim expoTemp As Double = Math.Max(0, Math.Min(4, Fix(Math.Log(inBytes, 1024))))
+        Dim exponent As Double = Math.Max(0, Math.Min(4, Fix(Math.Log(inBytes, 1024))))
 
-        If expoTemp = 0 Then
+        If exponent = 0 Then
             ByteStr = "Bytes"
-        ElseIf expoTemp = 1 Then
+        ElseIf exponent = 1 Then
             ByteStr = "KB"
-        ElseIf expoTemp = 2 Then
+        ElseIf exponent = 2 Then
             ByteStr = "MB"
-        ElseIf expoTemp = 3 Then
+        ElseIf exponent = 3 Then
             ByteStr = "GB"
-        ElseIf expoTemp = 4 Then
+        ElseIf exponent = 4 Then
             ByteStr = "TB"
         End If
-        Dim Randomtemp As String
 
         If Not ByteStr = "Bytes" Then
 
             ' When the unit is above bytes, the value in that unit is cut to two decimals, with a
             ' "." in every culture. For example, 1,572,864 bytes gives exponent 2, shown as "1.50 MB".
-            Randomtemp = (Int(inBytes * 100 / 1024 ^ expoTemp) / 100).ToString("0.00", Globalization.CultureInfo.InvariantCulture)
-            Randomtemp &= " " & ByteStr
-            Return Randomtemp
+            Return (Int(inBytes * 100 / 1024 ^ exponent) / 100).ToString("0.00", Globalization.CultureInfo.InvariantCulture) & " " & ByteStr
 
         Else
-            Return inBytes / ((1024 ^ expoTemp)) & " " & ByteStr
+            Return inBytes / 1024 ^ exponent & " " & ByteStr
 
         End If
 
@@ -403,7 +398,7 @@ Public Class Main
         ChangePassword.ShowDialog()
     End Sub
 
-    Private Sub ExitToolStripMenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ExitToolStripMenuExit.Click
+    Private Sub ExitToolStripMenuExit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ExitToolStripMenuExit.Click
         ConfirmMSG.ShowMessage("Exit", "Are you sure you want to exit?", Color.Black)
 
     End Sub
@@ -684,7 +679,7 @@ Public Class Main
         Signup.ShowDialog()
     End Sub
 
-    Private Sub WebBrowser1_DocumentCompleted(ByVal sender As System.Object, ByVal e As System.Windows.Forms.WebBrowserDocumentCompletedEventArgs) Handles Browser.DocumentCompleted
+    Private Sub Browser_DocumentCompleted(ByVal sender As System.Object, ByVal e As System.Windows.Forms.WebBrowserDocumentCompletedEventArgs) Handles Browser.DocumentCompleted
 
     End Sub
 
