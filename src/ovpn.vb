@@ -200,9 +200,8 @@ Public Class ovpn
                 If stream.DataAvailable Then
                     ' The VB bound is the upper index, so the buffer holds 4097 bytes.
                     Dim data(4096) As Byte
-                    Dim responseData As [String] = [String].Empty
-                    Dim bytes As [Int32] = stream.Read(data, 0, data.Length)
-                    responseData = System.Text.Encoding.ASCII.GetString(data, 0, bytes)
+                    Dim bytes As Integer = stream.Read(data, 0, data.Length)
+                    Dim responseData As String = System.Text.Encoding.ASCII.GetString(data, 0, bytes)
                     Application.DoEvents()
 
                     Return responseData
@@ -228,7 +227,7 @@ Public Class ovpn
         strPassword = Password
         OVCheck()
         Application.DoEvents()
-        Start(Host, CInt(CStr(Port)))
+        Start(Host, Port)
 
     End Sub
     Public Sub StartOpening() Handles Me.ProgramIsRunning
@@ -370,11 +369,11 @@ Public Class ovpn
     ''' report.
     ''' </summary>
     Public Function GetBytesStatus() As ArrayList
-        Dim myar As New ArrayList
-        myar.Add(LastRx)
-        myar.Add(LastTx)
+        Dim counts As New ArrayList
+        counts.Add(LastRx)
+        counts.Add(LastTx)
        
-        Return myar
+        Return counts
     End Function
     Public Sub Disconnect()
         Try
