@@ -64,9 +64,7 @@ Public Class Utils
         Try
             Dim _ElriNor As New Melrebex.ElriNor.ElriNor
             _ElriNor.Url = Configs.GetSelectedURL
-            Dim _CheckSum As String = _ElriNor.GetServersCheckSum
-            _CheckSum = Decrypt(_CheckSum)
-            Return _CheckSum
+            Return Decrypt(_ElriNor.GetServersCheckSum)
         Catch ex As Exception
             Return Nothing
         End Try
@@ -174,20 +172,18 @@ Public Class Utils
 
 
         Dim AES As New System.Security.Cryptography.RijndaelManaged
-        Dim Hash_AES As New System.Security.Cryptography.MD5CryptoServiceProvider
-        Dim encrypted As String = ""
+        Dim md5Hash As New System.Security.Cryptography.MD5CryptoServiceProvider
 
         Try
             Dim hash(31) As Byte
-            Dim temp As Byte() = Hash_AES.ComputeHash(System.Text.ASCIIEncoding.ASCII.GetBytes(pass))
+            Dim temp As Byte() = md5Hash.ComputeHash(System.Text.ASCIIEncoding.ASCII.GetBytes(pass))
             Array.Copy(temp, 0, hash, 0, 16)
             Array.Copy(temp, 0, hash, 15, 16)
             AES.Key = hash
             AES.Mode = Security.Cryptography.CipherMode.ECB
-            Dim DESEncrypter As System.Security.Cryptography.ICryptoTransform = AES.CreateEncryptor
+            Dim encryptor As System.Security.Cryptography.ICryptoTransform = AES.CreateEncryptor
             Dim Buffer As Byte() = System.Text.ASCIIEncoding.ASCII.GetBytes(input)
-            encrypted = Convert.ToBase64String(DESEncrypter.TransformFinalBlock(Buffer, 0, Buffer.Length))
-            Return encrypted
+            Return Convert.ToBase64String(encryptor.TransformFinalBlock(Buffer, 0, Buffer.Length))
         Catch ex As Exception
             Return Nothing
         End Try
@@ -195,19 +191,17 @@ Public Class Utils
 
     Private Shared Function AES_Decrypt(ByVal input As String, ByVal pass As String) As String
         Dim AES As New System.Security.Cryptography.RijndaelManaged
-        Dim Hash_AES As New System.Security.Cryptography.MD5CryptoServiceProvider
-        Dim decrypted As String = ""
+        Dim md5Hash As New System.Security.Cryptography.MD5CryptoServiceProvider
         Try
             Dim hash(31) As Byte
-            Dim temp As Byte() = Hash_AES.ComputeHash(System.Text.ASCIIEncoding.ASCII.GetBytes(pass))
+            Dim temp As Byte() = md5Hash.ComputeHash(System.Text.ASCIIEncoding.ASCII.GetBytes(pass))
             Array.Copy(temp, 0, hash, 0, 16)
             Array.Copy(temp, 0, hash, 15, 16)
             AES.Key = hash
             AES.Mode = Security.Cryptography.CipherMode.ECB
-            Dim DESDecrypter As System.Security.Cryptography.ICryptoTransform = AES.CreateDecryptor
+            Dim decryptor As System.Security.Cryptography.ICryptoTransform = AES.CreateDecryptor
             Dim Buffer As Byte() = Convert.FromBase64String(input)
-            decrypted = System.Text.ASCIIEncoding.ASCII.GetString(DESDecrypter.TransformFinalBlock(Buffer, 0, Buffer.Length))
-            Return decrypted
+            Return System.Text.ASCIIEncoding.ASCII.GetString(decryptor.TransformFinalBlock(Buffer, 0, Buffer.Length))
         Catch ex As Exception
             Return Nothing
         End Try
@@ -215,8 +209,8 @@ Public Class Utils
 
     Shared Function IsEmailValid(ByVal Email As String) As Boolean
         Dim email_Regex As String = "^[a-zA-Z][\w\.-]*[a-zA-Z0-9]@[a-zA-Z0-9][\w\.-]*[a-zA-Z0-9]\." & "[a-zA-Z][a-zA-Z\.]*[a-zA-Z]$"
-        Dim ValiDateMatch As System.Text.RegularExpressions.Match = System.Text.RegularExpressions.Regex.Match(Email, email_Regex)
-        If (ValiDateMatch.Success) Then
+        Dim emailMatch As System.Text.RegularExpressions.Match = System.Text.RegularExpressions.Regex.Match(Email, email_Regex)
+        If (emailMatch.Success) Then
             Return True
         Else
             Return False
@@ -280,9 +274,7 @@ Public Class Utils
         Try
             Dim _ElriNor As New Melrebex.ElriNor.ElriNor
             _ElriNor.Url = Configs.GetSelectedURL
-            Dim _RemainingDays As Integer = _ElriNor.GetRemainingDays(Encrypt(Username), Encrypt(Password))
-
-            Return _RemainingDays
+            Return _ElriNor.GetRemainingDays(Encrypt(Username), Encrypt(Password))
         Catch ex As Exception
             Return Nothing
         End Try
@@ -292,18 +284,14 @@ Public Class Utils
         Try
             Dim _ElriNor As New Melrebex.ElriNor.ElriNor
             _ElriNor.Url = Configs.GetSelectedURL
-            Dim _BrowserUrl As String = _ElriNor.GetBrowserURL(Encrypt(Username), Encrypt(Password))
-            Return _BrowserUrl
+            Return _ElriNor.GetBrowserURL(Encrypt(Username), Encrypt(Password))
         Catch ex As Exception
             Return Nothing
         End Try
     End Function
 
     Shared Sub CentralizeControl(ByRef inForm As Form, ByRef Control As Control)
-        Dim iLeft As Integer
-
-        iLeft = inForm.Width / 2 - Control.Width / 2
-        Control.Left = iLeft
+        Control.Left = inForm.Width / 2 - Control.Width / 2
 
     End Sub
 
