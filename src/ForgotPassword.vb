@@ -64,7 +64,7 @@ Public Class ForgotPassword
         Recaptcha()
     End Sub
 
-    Private Sub btnCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnClose.Click
+    Private Sub btnClose_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnClose.Click
         Close()
         BeginInvoke(New MethodInvoker(AddressOf Dispose))
     End Sub

@@ -5,14 +5,13 @@ Public Class LoginInformation
 
     Private Sub btnSave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSave.Click
         Try
-            Dim UM As New Melrebex.ElriNor.ElriNor
-            Dim UACC As New AccountInfo
-            UACC.Username = txtEmail.Text
-            UACC.Password = txtPassword.Text
+            Dim account As New AccountInfo
+            account.Username = txtEmail.Text
+            account.Password = txtPassword.Text
             ' The account is stored and the form closed only when the address passes
             ' Utils.IsEmailValid; otherwise the typed values stay in place.
             If Utils.IsEmailValid(txtEmail.Text) Then
-                Configs.StoreAccount(UACC)
+                Configs.StoreAccount(account)
                 ' Runs after StoreAccount, so the new account is already saved when remaining days
                 ' are refreshed.
                 If Main.FoundaUrl Then
@@ -53,7 +52,7 @@ Public Class LoginInformation
         Me.BeginInvoke(New MethodInvoker(AddressOf Dispose))
     End Sub
 
-    Private Sub lnkForgotPAssword_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles lnkForgotPassword.LinkClicked
+    Private Sub lnkForgotPassword_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles lnkForgotPassword.LinkClicked
         Me.Close()
         ForgotPassword.ShowDialog()
         Me.BeginInvoke(New MethodInvoker(AddressOf Dispose))

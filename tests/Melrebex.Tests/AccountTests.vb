@@ -146,7 +146,7 @@ Public Class AccountTests
         Dim main As Main = ShowMain()
         Post(Sub() CallPrivate(main, "lbllnkAccount_Click", Nothing, EventArgs.Empty))
         Dim login As Form = OpenDialog("LoginInformation")
-        Post(Sub() CallPrivate(login, "lnkForgotPAssword_LinkClicked", Nothing, Nothing))
+        Post(Sub() CallPrivate(login, "lnkForgotPassword_LinkClicked", Nothing, Nothing))
         Dim dialog As Form = OpenDialog("ForgotPassword")
         Dim send = Function(address As String, captcha As String) Submit(dialog, "btnSendPassword", "txtEmail", address, "txtCaptcha", captcha)
         Assert.Equal("The captcha is not correct, please enter the correct captcha.", send(account.Username, "WRONG"))
