@@ -44,29 +44,31 @@ Namespace DotRas
         Public Property EntryName As String
         Public Property Credentials As NetworkCredential
         Public Event StateChanged(ByVal sender As Object, ByVal e As StateChangedEventArgs)
-        Private cancelled As Boolean
+        ''' <summary>The dial in progress, one object per dial: a cancelled or earlier dial reports nothing more.</summary>
+        Private current As Object
 
         ''' <summary>Returns at once; the states are reported from another thread.</summary>
         Public Sub DialAsync()
-            cancelled = False
-            Dim worker As New Thread(AddressOf Dial) With {.IsBackground = True}
+            Dim token As New Object
+            current = token
+            Dim worker As New Thread(Sub() Dial(token)) With {.IsBackground = True}
             worker.Start()
         End Sub
 
         ''' <summary>Stops the dial in progress: it reports no further state and makes no connection.</summary>
         Public Sub DialAsyncCancel()
-            cancelled = True
+            current = Nothing
         End Sub
 
-        Private Sub Report(ByVal state As RasConnectionState, Optional ByVal handle As IntPtr = Nothing)
+        Private Sub Report(ByVal token As Object, ByVal state As RasConnectionState, Optional ByVal handle As IntPtr = Nothing)
             Thread.Sleep(100)
-            If cancelled Then Return
+            If token IsNot current Then Return
             RaiseEvent StateChanged(Me, New StateChangedEventArgs(state, handle))
         End Sub
 
-        Private Sub Dial()
-            Report(RasConnectionState.PortOpened)
-            Report(RasConnectionState.ConnectDevice)
+        Private Sub Dial(ByVal token As Object)
+            Report(token, RasConnectionState.PortOpened)
+            Report(token, RasConnectionState.ConnectDevice)
             Dim book As New RasPhoneBook
             book.Open(PhoneBookPath)
             Dim entry As RasEntry = book.Entries(EntryName)
@@ -76,15 +78,15 @@ Namespace DotRas
             Catch ex As Exception
             End Try
             If Not resolves Then
-                Report(RasConnectionState.ConnectDevice)
+                Report(token, RasConnectionState.ConnectDevice)
                 Return
             End If
-            Report(RasConnectionState.AuthNotify)
-            Report(RasConnectionState.AuthProject)
-            Report(RasConnectionState.Authenticated)
-            Report(RasConnectionState.Projected)
-            If cancelled Then Return
-            Report(RasConnectionState.Connected, RasConnection.Open())
+            Report(token, RasConnectionState.AuthNotify)
+            Report(token, RasConnectionState.AuthProject)
+            Report(token, RasConnectionState.Authenticated)
+            Report(token, RasConnectionState.Projected)
+            If token IsNot current Then Return
+            Report(token, RasConnectionState.Connected, RasConnection.Open())
         End Sub
     End Class
 

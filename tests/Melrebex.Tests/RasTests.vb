@@ -117,6 +117,13 @@ Public Class RasTests
         connector.Disconnect(vpn)
         Threading.Thread.Sleep(1500)
         Assert.Empty(raised)
+        ' A dial right after a cancelled one is reported alone.
+        connector.Connect(vpn)
+        connector.Disconnect(vpn)
+        connector.Connect(vpn)
+        Threading.Thread.Sleep(1500)
+        Assert.Equal({"Connected"}, raised)
+        connector.Disconnect(vpn)
     End Sub
 
 End Class
